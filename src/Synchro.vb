@@ -321,7 +321,7 @@ Public Class Synchro
         For i = 1 To AG.AnzahlTeilArbeitsgaenge
             ArbeitsgangText = ""
             For k = 0 To 7
-                ArbeitsgangText &= AG.Item(i, k) & "#"
+                ArbeitsgangText &= AG(i, k) & "#"
 
             Next k
             SaveArbeitsgaengeTxt.WriteLine(ArbeitsgangText)
