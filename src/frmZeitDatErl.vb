@@ -178,6 +178,7 @@ Public Class frmZeitDatErl
         ' After saving, the main window is shown again and its display is refreshed.
         frmHaupt.FensterZurücksetzen()
         frmHaupt.Visible = True
+        Me.Hide()
 
         frmHaupt.frmAnzeigen.DatenAktualisieren()
     End Sub
