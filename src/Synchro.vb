@@ -69,240 +69,246 @@ Public Class Synchro
         Dim RR As Integer
         ' Encoding.Default reads the file in the device's ANSI code page, which the umlauts in the
         ' data depend on.
-        Dim Textdatei As New System.IO.StreamReader("\My Documents\BeTaMobil\SyncStamm.dat", System.Text.Encoding.Default)
+        Using Textdatei As New System.IO.StreamReader("\My Documents\BeTaMobil\SyncStamm.dat", System.Text.Encoding.Default)
 
-        'Tabelle leeren:
-        StammPersTabTemp.Clear()
-        StammKultTabTemp.Clear()
-        StammStandTabTemp.Clear()
-        StammTätigTabTemp.Clear()
-        ' Clear removes rows but keeps columns, so the columns are added only on the first call.
-        ' The tables are reused across calls.
-        If StammPersTabTemp.Columns.Count = 0 Then
-            StammPersTabTemp.Columns.Add()
-            StammPersTabTemp.Columns.Add()
-            StammPersTabTemp.Columns.Add()
-            StammPersTabTemp.Columns.Add()
-            StammPersTabTemp.Columns.Add()
-        End If
-
-        If StammKultTabTemp.Columns.Count = 0 Then
-            StammKultTabTemp.Columns.Add()
-            StammKultTabTemp.Columns.Add()
-            StammKultTabTemp.Columns.Add()
-            StammKultTabTemp.Columns.Add()
-        End If
-
-        If StammStandTabTemp.Columns.Count = 0 Then
-            StammStandTabTemp.Columns.Add()
-            StammStandTabTemp.Columns.Add()
-            StammStandTabTemp.Columns.Add()
-            StammStandTabTemp.Columns.Add()
-        End If
-
-        If StammTätigTabTemp.Columns.Count = 0 Then
-            StammTätigTabTemp.Columns.Add()
-            StammTätigTabTemp.Columns.Add()
-            StammTätigTabTemp.Columns.Add()
-            StammTätigTabTemp.Columns.Add()
-        End If
-
-        Do While Textdatei.Peek <> -1
-            Dim Line As String = Textdatei.ReadLine
-            Select Case Line
-                ' A category name switches the target table for all following lines until the next
-                ' name. Data lines before any category are ignored.
-                Case "Personal"
-                    Stammkategorie = Line
-                    blnKat = True
-                Case "Kulturen"
-                    Stammkategorie = Line
-                    blnKat = True
-                Case "Standorte"
-                    Stammkategorie = Line
-                    blnKat = True
-                Case "Taetigkeiten"
-                    Stammkategorie = Line
-                    blnKat = True
-                Case Else
-                    blnKat = False
-                    t = 0
-            End Select
-            ' The first line of the file always sets frmHaupt.Modus. If it is not a category name,
-            ' it is not stored as data, because no category is active yet.
-            If blnFirst = True Then
-                frmHaupt.Modus = Line
-                blnFirst = False
+            'Tabelle leeren:
+            StammPersTabTemp.Clear()
+            StammKultTabTemp.Clear()
+            StammStandTabTemp.Clear()
+            StammTätigTabTemp.Clear()
+            ' Clear removes rows but keeps columns, so the columns are added only on the first call.
+            ' The tables are reused across calls.
+            If StammPersTabTemp.Columns.Count = 0 Then
+                StammPersTabTemp.Columns.Add()
+                StammPersTabTemp.Columns.Add()
+                StammPersTabTemp.Columns.Add()
+                StammPersTabTemp.Columns.Add()
+                StammPersTabTemp.Columns.Add()
             End If
-            If blnFirst = False And blnKat = False Then
-                '****************************************************
-                'Zeile in einzelne Werte aufsplitten:
-                '****************************************************
 
-                If Stammkategorie = "Personal" Then
-                    ' P indexes the row just added; this holds only because the table was cleared
-                    ' before the loop and each data line adds exactly one row.
-                    StammPersTabTemp.Rows.Add()
-                    position = 0
-                    RR = 0
-                    For i = 1 To Len(Line)
-                        RR += 1
-                        char2 = Mid(Line, i, 1)
-                        'alles bis zu einem Hashtag auslesen:
-                        If char2 = "#" Then
-                            'hier noch überprüfen ob doppeltes Hashtag:
-                            If Not Mid(Line, i - 1, 1) = "#" Then
-                                ' Fields end at each "#"; text after the last "#" is dropped.
-                                ' Example: "12#Meier##" gives "12", "Meier", "". RR counts the
-                                ' characters since the previous "#", including the "#" itself.
-                                StammPersTabTemp.Rows(P)(position) = Mid(Line, i - (RR - 1), RR - 1)
-                                position += 1
-                                RR = 0
-                            Else
-                                ' A "#" right after another "#" stores an empty field, so columns
-                                ' keep their positions.
-                                StammPersTabTemp.Rows(P)(position) = ""
-                                position += 1
-                                RR = 0
-                            End If
-                        End If
-                    Next
-                    P += 1
-                End If
-                If Stammkategorie = "Kulturen" Then
-                    StammKultTabTemp.Rows.Add()
-                    position = 0
-                    RR = 0
-                    For i = 1 To Len(Line)
-                        RR += 1
-                        char2 = Mid(Line, i, 1)
-                        'alles bis zu einem Hashtag auslesen:
-                        If char2 = "#" Then
-                            If Not Mid(Line, i - 1, 1) = "#" Then
-                                StammKultTabTemp.Rows(K)(position) = Mid(Line, i - (RR - 1), RR - 1)
-                                position += 1
-                                RR = 0
-                            Else
-                                StammKultTabTemp.Rows(K)(position) = ""
-                                position += 1
-                                RR = 0
-                            End If
-
-
-                        End If
-                    Next
-                    K += 1
-                End If
-                If Stammkategorie = "Standorte" Then
-                    StammStandTabTemp.Rows.Add()
-                    position = 0
-                    RR = 0
-                    For i = 1 To Len(Line)
-                        RR += 1
-                        char2 = Mid(Line, i, 1)
-                        'alles bis zu einem Hashtag auslesen:
-                        If char2 = "#" Then
-                            If Not Mid(Line, i - 1, 1) = "#" Then
-                                StammStandTabTemp.Rows(S)(position) = Mid(Line, i - (RR - 1), RR - 1)
-                                position += 1
-                                RR = 0
-                            Else
-                                StammStandTabTemp.Rows(S)(position) = ""
-                                position += 1
-                                RR = 0
-                            End If
-
-
-                        End If
-                    Next
-                    S += 1
-                End If
-                If Stammkategorie = "Taetigkeiten" Then
-                    StammTätigTabTemp.Rows.Add()
-                    position = 0
-                    RR = 0
-                    For i = 1 To Len(Line)
-                        RR += 1
-                        char2 = Mid(Line, i, 1)
-                        'alles bis zu einem Hashtag auslesen:
-                        If char2 = "#" Then
-                            If Not Mid(Line, i - 1, 1) = "#" Then
-                                StammTätigTabTemp.Rows(T1)(position) = Mid(Line, i - (RR - 1), RR - 1)
-                                position += 1
-                                RR = 0
-                            Else
-                                StammTätigTabTemp.Rows(T1)(position) = ""
-                                position += 1
-                                RR = 0
-                            End If
-
-
-                        End If
-                    Next
-                    T1 += 1
-                End If
+            If StammKultTabTemp.Columns.Count = 0 Then
+                StammKultTabTemp.Columns.Add()
+                StammKultTabTemp.Columns.Add()
+                StammKultTabTemp.Columns.Add()
+                StammKultTabTemp.Columns.Add()
             End If
-            blnKat = False
-            t = t + 1
-        Loop
-        ' The forms are reset only after all tables are filled, so they never see a half-loaded
-        ' state.
-        If blnReset Then
-            frmPersonal.EingabenLoeschen()
-            frmKulturen.Reset()
-            frmStandorte.Reset()
-            frmTätigkeiten.Reset()
-        End If
-        Textdatei.Close()
+
+            If StammStandTabTemp.Columns.Count = 0 Then
+                StammStandTabTemp.Columns.Add()
+                StammStandTabTemp.Columns.Add()
+                StammStandTabTemp.Columns.Add()
+                StammStandTabTemp.Columns.Add()
+            End If
+
+            If StammTätigTabTemp.Columns.Count = 0 Then
+                StammTätigTabTemp.Columns.Add()
+                StammTätigTabTemp.Columns.Add()
+                StammTätigTabTemp.Columns.Add()
+                StammTätigTabTemp.Columns.Add()
+            End If
+
+            Do While Textdatei.Peek <> -1
+                Dim Line As String = Textdatei.ReadLine
+                Select Case Line
+                    ' A category name switches the target table for all following lines until the next
+                    ' name. Data lines before any category are ignored.
+                    Case "Personal"
+                        Stammkategorie = Line
+                        blnKat = True
+                    Case "Kulturen"
+                        Stammkategorie = Line
+                        blnKat = True
+                    Case "Standorte"
+                        Stammkategorie = Line
+                        blnKat = True
+                    Case "Taetigkeiten"
+                        Stammkategorie = Line
+                        blnKat = True
+                    Case Else
+                        blnKat = False
+                        t = 0
+                End Select
+                ' The first line of the file always sets frmHaupt.Modus. If it is not a category name,
+                ' it is not stored as data, because no category is active yet.
+                If blnFirst = True Then
+                    frmHaupt.Modus = Line
+                    blnFirst = False
+                End If
+                If blnFirst = False And blnKat = False Then
+                    '****************************************************
+                    'Zeile in einzelne Werte aufsplitten:
+                    '****************************************************
+
+                    If Stammkategorie = "Personal" Then
+                        ' P indexes the row just added; this holds only because the table was cleared
+                        ' before the loop and each data line adds exactly one row.
+                        StammPersTabTemp.Rows.Add()
+                        position = 0
+                        RR = 0
+                        For i = 1 To Len(Line)
+                            RR += 1
+                            char2 = Mid(Line, i, 1)
+                            'alles bis zu einem Hashtag auslesen:
+                            If char2 = "#" Then
+                                'hier noch überprüfen ob doppeltes Hashtag:
+                                If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
+                                    ' Fields end at each "#"; text after the last "#" is dropped.
+                                    ' Example: "12#Meier##" gives "12", "Meier", "". RR counts the
+                                    ' characters since the previous "#", including the "#" itself.
+                                    StammPersTabTemp.Rows(P)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    position += 1
+                                    RR = 0
+                                Else
+                                    ' A "#" right after another "#" stores an empty field, so columns
+                                    ' keep their positions.
+                                    StammPersTabTemp.Rows(P)(position) = ""
+                                    position += 1
+                                    RR = 0
+                                End If
+                            End If
+                        Next
+                        P += 1
+                    End If
+                    If Stammkategorie = "Kulturen" Then
+                        StammKultTabTemp.Rows.Add()
+                        position = 0
+                        RR = 0
+                        For i = 1 To Len(Line)
+                            RR += 1
+                            char2 = Mid(Line, i, 1)
+                            'alles bis zu einem Hashtag auslesen:
+                            If char2 = "#" Then
+                                If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
+                                    StammKultTabTemp.Rows(K)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    position += 1
+                                    RR = 0
+                                Else
+                                    StammKultTabTemp.Rows(K)(position) = ""
+                                    position += 1
+                                    RR = 0
+                                End If
+
+
+                            End If
+                        Next
+                        K += 1
+                    End If
+                    If Stammkategorie = "Standorte" Then
+                        StammStandTabTemp.Rows.Add()
+                        position = 0
+                        RR = 0
+                        For i = 1 To Len(Line)
+                            RR += 1
+                            char2 = Mid(Line, i, 1)
+                            'alles bis zu einem Hashtag auslesen:
+                            If char2 = "#" Then
+                                If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
+                                    StammStandTabTemp.Rows(S)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    position += 1
+                                    RR = 0
+                                Else
+                                    StammStandTabTemp.Rows(S)(position) = ""
+                                    position += 1
+                                    RR = 0
+                                End If
+
+
+                            End If
+                        Next
+                        S += 1
+                    End If
+                    If Stammkategorie = "Taetigkeiten" Then
+                        StammTätigTabTemp.Rows.Add()
+                        position = 0
+                        RR = 0
+                        For i = 1 To Len(Line)
+                            RR += 1
+                            char2 = Mid(Line, i, 1)
+                            'alles bis zu einem Hashtag auslesen:
+                            If char2 = "#" Then
+                                If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
+                                    StammTätigTabTemp.Rows(T1)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    position += 1
+                                    RR = 0
+                                Else
+                                    StammTätigTabTemp.Rows(T1)(position) = ""
+                                    position += 1
+                                    RR = 0
+                                End If
+
+
+                            End If
+                        Next
+                        T1 += 1
+                    End If
+                End If
+                blnKat = False
+                t = t + 1
+            Loop
+            ' The forms are reset only after all tables are filled, so they never see a half-loaded
+            ' state.
+            If blnReset Then
+                frmPersonal.EingabenLoeschen()
+                frmKulturen.Reset()
+                frmStandorte.Reset()
+                frmTätigkeiten.Reset()
+            End If
+        End Using
     End Sub
-    Public Sub ArbeitenEinlesen()
+    ''' <summary>
+    ''' Returns False on any exception, also when the file is missing. Rows read before the error
+    ''' stay in the table.
+    ''' </summary>
+    Public Function ArbeitenEinlesen() As Boolean
         Try
             ArbeitenEinlesenCode()
+            Return True
         Catch ex As Exception
+            Return False
         End Try
-    End Sub
+    End Function
     Public Sub ArbeitenEinlesenCode()
         Dim i As Integer
         Dim AnzahlWerte As Integer
-        Dim ArbeitsBearbeitungstext As System.IO.StreamReader = IO.File.OpenText("\My Documents\BeTaMobil\SyncArbeiten.dat")
-        Dim Arbeitzeile As String
-        ' Arbeitzaehler is not reset per line. It starts at zero on each line only if the previous
-        ' line ended with "#", which ArbeitenSpeichern always writes.
-        Dim Arbeitzaehler As Integer = 0
-        Dim [Char] As String
-        Dim position As Integer
-        Dim P As Integer = -1
-        StammArbeitenTabTemp.Clear()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
-        StammArbeitenTabTemp.Columns.Add()
+        Using ArbeitsBearbeitungstext As System.IO.StreamReader = IO.File.OpenText("\My Documents\BeTaMobil\SyncArbeiten.dat")
+            Dim Arbeitzeile As String
+            ' Arbeitzaehler is not reset per line. It starts at zero on each line only if the previous
+            ' line ended with "#", which ArbeitenSpeichern always writes.
+            Dim Arbeitzaehler As Integer = 0
+            Dim [Char] As String
+            Dim position As Integer
+            Dim P As Integer = -1
+            StammArbeitenTabTemp.Clear()
+            If StammArbeitenTabTemp.Columns.Count = 0 Then
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+                StammArbeitenTabTemp.Columns.Add()
+            End If
 
-        Do While ArbeitsBearbeitungstext.Peek <> -1
-            Arbeitzeile = ArbeitsBearbeitungstext.ReadLine
-            position = 0
-            P += 1
-            StammArbeitenTabTemp.Rows.Add()
-            For i = 1 To Len(Arbeitzeile)
-                Arbeitzaehler += 1
-                [Char] = Mid(Arbeitzeile, i, 1)
-                If [Char] = "#" Then
-                    ' Only a "#" that is not directly followed by another "#" ends a field. The
-                    ' counter is reset on every "#".
-                    If Not Mid(Arbeitzeile, i + 1, 1) = "#" Then
+            Do While ArbeitsBearbeitungstext.Peek <> -1
+                Arbeitzeile = ArbeitsBearbeitungstext.ReadLine
+                position = 0
+                P += 1
+                StammArbeitenTabTemp.Rows.Add()
+                For i = 1 To Len(Arbeitzeile)
+                    Arbeitzaehler += 1
+                    [Char] = Mid(Arbeitzeile, i, 1)
+                    If [Char] = "#" Then
+                        ' Every "#" ends a field, so "##" stores an empty one. The counter is reset on
+                        ' every "#".
                         StammArbeitenTabTemp.Rows(P).Item(position) = Mid(Arbeitzeile, i - (Arbeitzaehler - 1), Arbeitzaehler - 1)
                         position += 1
+                        Arbeitzaehler = 0
                     End If
-                    Arbeitzaehler = 0
-                End If
 
-            Next i
-        Loop
-        ArbeitsBearbeitungstext.Close()
+                Next i
+            Loop
+        End Using
 
     End Sub
 
@@ -335,9 +341,6 @@ Public Class Synchro
         StammTätigTabTemp.Clear()
     End Sub
     Public Sub ArbLöschen()
-        StammPersTabTemp.Clear()
-        StammKultTabTemp.Clear()
-        StammStandTabTemp.Clear()
-        StammTätigTabTemp.Clear()
+        StammArbeitenTabTemp.Clear()
     End Sub
 End Class

@@ -9,23 +9,28 @@ Personal
 P1#Meier##P0#Falsch#Rest
 Kulturen
 K1#Tomaten#K0#Falsch#
+#Gurken#K0#Falsch#
 ")
         Dim daten As New Synchro
         Assert.True(daten.StammEinlesen(False))
         Assert.Equal({"P1", "Meier", "", "P0", "Falsch"}, daten.StammPersTabTemp.Rows.Cast(Of DataRow).Single().ItemArray)
-        Assert.Equal({"K1", "Tomaten", "K0", "Falsch"}, daten.StammKultTabTemp.Rows.Cast(Of DataRow).Single().ItemArray)
+        Assert.Equal({New Object() {"K1", "Tomaten", "K0", "Falsch"}, New Object() {"", "Gurken", "K0", "Falsch"}},
+                     daten.StammKultTabTemp.Rows.Cast(Of DataRow).Select(Function(r) r.ItemArray))
         Assert.Equal(0, daten.StammStandTabTemp.Rows.Count)
     End Sub
 
     <Fact>
-    Public Sub FalscheErsteZeile()
+    Public Sub UnlesbareDateiGibtFalschUndWirdFreigegeben()
         Programm.Schreibe("SyncStamm.dat", "Personal
 P1#Meier#Hans#P0#Falsch#
 ")
         Assert.False(New Synchro().StammEinlesen(False))
-        ' The failed read leaves its reader open; collecting it frees the file for the next test.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
+        ' The failed read has let go of the file, so the office side can replace it.
+        Programm.Schreibe("SyncStamm.dat", Programm.Stammdaten)
+
+        Programm.Schreibe("SyncArbeiten.dat", "K1#Sta1#P1#StdT1#12/01/2026#1#Reihe #3#3#" & vbCrLf)
+        Assert.False(New Synchro().ArbeitenEinlesen())
+        Programm.Schreibe("SyncArbeiten.dat", "")
     End Sub
 
     <Fact>
@@ -35,7 +40,7 @@ P1#Meier#Hans#P0#Falsch#
         For Each id As Integer In {1, 2}
             Dim n As Integer = ag.Add()
             ag.Kultur(n) = "K" & id
-            ag.Standort(n) = "Sta1"
+            ag.Standort(n) = ""
             ag.Personal(n) = "P1"
             ag.Taetigkeit(n) = "StdT1"
             ag.Datum(n) = "12/02/2026"
@@ -47,7 +52,7 @@ P1#Meier#Hans#P0#Falsch#
         daten.ArbeitenSpeichern(ag)
         daten.ArbeitenEinlesen()
         Assert.Equal(2, daten.ArbeitenAbr.Rows.Count)
-        Assert.Equal({"K2", "Sta1", "P1", "StdT1", "12/02/2026", "1.5", "Beet vor dem Haus", "2"}, daten.ArbeitenAbr.Rows(1).ItemArray)
+        Assert.Equal({"K2", "", "P1", "StdT1", "12/02/2026", "1.5", "Beet vor dem Haus", "2"}, daten.ArbeitenAbr.Rows(1).ItemArray)
     End Sub
 
     <Fact>
