@@ -11,14 +11,16 @@ Public Class frmAnzeigen
     ''' work row.
     ''' </summary>
     Private Position As Integer = 1
+    Private blnLoeschenBestaetigen As Boolean
 
     ''' <summary>
     ''' Each activation rereads the data and starts again at session 1, so changes made on other
-    ''' screens show up here.
+    ''' screens show up here. Only the activation on closing the delete confirmation keeps the
+    ''' session shown, which is the one to delete.
     ''' </summary>
     Private Sub frmAnzeigen_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         'Werte aktualisieren
-        Position = 1
+        If Not blnLoeschenBestaetigen Then Position = 1
         DatenAktualisieren()
         ZeigeArbeitsgang()
     End Sub
@@ -267,7 +269,9 @@ Public Class frmAnzeigen
         Dim RueckLoeschen As MsgBoxResult
 
         ' Only OK deletes; Cancel leaves the data unchanged.
+        blnLoeschenBestaetigen = True
         RueckLoeschen = MsgBox("Bitte Löschen bestätigen", vbOKCancel, "BeTaMobil")
+        blnLoeschenBestaetigen = False
         If RueckLoeschen = MsgBoxResult.Ok Then
             AGLoeschen()
         End If
@@ -280,6 +284,13 @@ Public Class frmAnzeigen
         Dim n As Boolean
         Dim gesamt As Integer
         Dim SYNC As New Synchro
+
+        ' Stored work that can't be read would be lost by the rewrite below, so nothing is deleted
+        ' then.
+        If Not SYNC.ArbeitenEinlesen() And IO.File.Exists("\My Documents\BeTaMobil\SyncArbeiten.dat") Then
+            MsgBox("Gespeicherte Arbeiten konnten nicht eingelesen werden!", MsgBoxStyle.Critical, "BeTaMobil")
+            Exit Sub
+        End If
 
         gesamt = 0
         n = False

@@ -38,7 +38,7 @@ Public Class frmKulturen
                 ' TreeNode.ToString returns "TreeNode: " plus the text, so Mid from position 11
                 ' skips those 10 characters and leaves the node text. With no node selected this
                 ' line throws, and the Catch skips the row.
-                If Mid(trvKult1.SelectedNode.ToString, 11) = LTrim(KultTab.Rows(i).Item(1)) Then
+                If LTrim(Mid(trvKult1.SelectedNode.ToString, 11)) = LTrim(KultTab.Rows(i).Item(1)) Then
                     If KultTab.Rows(i).Item(3) = "Falsch" Then 'Einzelselektion 
                         'Kultur 
                         For j As Integer = 0 To (KultAuswahlTab.Rows.Count - 1)

@@ -46,7 +46,7 @@ Public Class frmPersonal
                 ' TreeNode.ToString returns "TreeNode: " followed by the text, so reading from
                 ' character 11 leaves only the node text. With no node selected, every row throws
                 ' and is skipped by the Catch, so nothing is added.
-                If Mid(trvPers1.SelectedNode.ToString, 11) = LTrim(PersTab.Rows(i).Item(2) & " " & PersTab.Rows(i).Item(1)) Then
+                If LTrim(Mid(trvPers1.SelectedNode.ToString, 11)) = LTrim(PersTab.Rows(i).Item(2) & " " & PersTab.Rows(i).Item(1)) Then
                     ' Only "Falsch" counts as a single person here; any other value in column 4 is
                     ' expanded as a group.
                     If PersTab.Rows(i).Item(4) = "Falsch" Then

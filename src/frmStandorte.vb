@@ -57,7 +57,7 @@ Public Class frmStandorte
             Try
                 'Übernimmt alle Elementknoten mit deren Unterknoten in lboStandAuswahl
 
-                If Mid(trvStand1.SelectedNode.ToString, 11) = LTrim(CStr(StandTab.Rows(i)(1))) Then
+                If LTrim(Mid(trvStand1.SelectedNode.ToString, 11)) = LTrim(CStr(StandTab.Rows(i)(1))) Then
                     'falsch muss nicht überprüft werden
                     If StandTab.Rows(i)(3) = "Falsch" Then
 

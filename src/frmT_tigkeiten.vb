@@ -43,7 +43,7 @@ Public Class frmTätigkeiten
                 ' TreeNode.ToString returns "TreeNode: " plus the node text, ten characters in
                 ' all, so Mid from position 11 yields the text itself. With no node selected this
                 ' throws, and the empty Catch skips every row, so nothing is added.
-                If Mid(trvTätig1.SelectedNode.ToString, 11) = LTrim(TätigTab.Rows(intTäZ).Item(1)) Then
+                If LTrim(Mid(trvTätig1.SelectedNode.ToString, 11)) = LTrim(TätigTab.Rows(intTäZ).Item(1)) Then
                     ' Only "Falsch" counts as a single activity here; any other value is expanded
                     ' as a group.
                     If TätigTab.Rows(intTäZ).Item(3) = "Falsch" Then

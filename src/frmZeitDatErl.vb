@@ -70,8 +70,12 @@ Public Class frmZeitDatErl
             End If
         End If
 
-        ' This mode requires crop and task; staff is not checked here.
+        ' This mode requires staff, crop and task.
         If frmHaupt.Modus = 4 Then
+            If frmHaupt.frmPersonal.PersAuswahlTab.Rows.Count = 0 Then
+                MsgBox("Kein Personal eingegeben!", MsgBoxStyle.Information, "BeTaMobil")
+                Exit Sub
+            End If
             If frmHaupt.frmKulturen.KultAuswahlTab.Rows.Count = 0 Then
                 MsgBox("Keine Kultur eingegeben!", MsgBoxStyle.Information, "BeTaMobil")
                 Exit Sub
@@ -111,11 +115,12 @@ Public Class frmZeitDatErl
         End If
 
 
-        Try
-            Sync.ArbeitenEinlesen()
-        Catch ex As System.Exception
-
-        End Try
+        ' Stored work that can't be read would be lost by the rewrite below, so nothing is saved
+        ' then.
+        If Not Sync.ArbeitenEinlesen() And IO.File.Exists("\My Documents\BeTaMobil\SyncArbeiten.dat") Then
+            MsgBox("Gespeicherte Arbeiten konnten nicht eingelesen werden!", MsgBoxStyle.Critical, "BeTaMobil")
+            Exit Sub
+        End If
 
         ' The list is rebuilt from the file on every save, so repeated saves do not duplicate the
         ' old records.
@@ -165,7 +170,9 @@ Public Class frmZeitDatErl
                         ' Only the date part is kept; the time of day is dropped.
                         Arbeitsgaenge.Datum(n) = dtpDatum.Value.Date
                         Arbeitsgaenge.Dauer(n) = dauer
-                        Arbeitsgaenge.Erlaeuterung(n) = txtErläut.Text
+                        ' "#" ends a field and a line break a record in the file, so neither stays in
+                        ' the note.
+                        Arbeitsgaenge.Erlaeuterung(n) = Replace(Replace(Replace(txtErläut.Text, "#", " "), vbCr, ""), vbLf, " ")
                         ' Every combination gets the same ID, so they form one work entry.
                         Arbeitsgaenge.ArbeitsgangID(n) = count2
                     Next t

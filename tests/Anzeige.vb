@@ -14,8 +14,7 @@ K21#Sta21#P21#StdT21#12/03/2026#0.75#drei#3#
     Private Sub Oeffnen()
         Programm.Schreibe("SyncArbeiten.dat", Arbeiten)
         Haupt.btnAnzeigen.PerformClick()
-        ' Without a window manager nothing activates the shown window, so its Activated is raised here.
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Haupt.frmAnzeigen, {EventArgs.Empty})
+        Programm.Aktivieren(Haupt.frmAnzeigen)
     End Sub
 
     <Fact>
@@ -37,15 +36,24 @@ K21#Sta21#P21#StdT21#12/03/2026#0.75#drei#3#
     Public Sub LoeschenEntferntArbeitsgangUndSchliesstDieLuecke()
         Oeffnen()
         Haupt.frmAnzeigen.btnVor.PerformClick()
-        Using New Meldungen(DialogResult.Cancel)
+        Using New Meldungen(DialogResult.Cancel, Haupt.frmAnzeigen)
             Haupt.frmAnzeigen.btnLoeschen.PerformClick()
         End Using
         Assert.Equal(Arbeiten.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries), Programm.Arbeiten())
+        Assert.Equal("Arbeitsgang: 2 von 3", Liste()(0))
 
-        Using New Meldungen(DialogResult.OK)
+        Using New Meldungen(DialogResult.OK, Haupt.frmAnzeigen)
             Haupt.frmAnzeigen.btnLoeschen.PerformClick()
         End Using
         Assert.Equal({"K1#Sta1#P1#StdT1#12/01/2026#1#eins#1#", "K21#Sta21#P21#StdT21#12/03/2026#0.75#drei#2#"}, Programm.Arbeiten())
         Assert.Equal("Arbeitsgang: 1 von 2", Liste()(0))
+
+        ' A record that can't be read, written with a "#" in its note, keeps the file as it is.
+        Programm.Schreibe("SyncArbeiten.dat", Arbeiten & "K1#Sta1#P1#StdT1#12/04/2026#1#Reihe #3#4#" & vbCrLf)
+        Using m As New Meldungen(DialogResult.OK, Haupt.frmAnzeigen)
+            Haupt.frmAnzeigen.btnLoeschen.PerformClick()
+            Assert.Equal(2, m.Anzahl)
+        End Using
+        Assert.Equal(5, Programm.Arbeiten().Length)
     End Sub
 End Class

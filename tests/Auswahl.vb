@@ -23,7 +23,7 @@ Public Class Auswahl
     Public Sub PersonalWaehlen()
         Haupt.btnNeu.PerformClick()
         With Haupt.frmPersonal
-            Pruefe(.trvPers1, .lstPers2, .btnRein, .btnRaus, "Hans Meier", "Kolonne", "Eva Huber", "Azubis", "Tim Koch")
+            Pruefe(.trvPers1, .lstPers2, .btnRein, .btnRaus, "Hans Meier", " Kolonne", "Eva Huber", "Azubis", "Tim Koch")
         End With
     End Sub
 
@@ -32,7 +32,7 @@ Public Class Auswahl
         Haupt.btnNeu.PerformClick()
         Haupt.frmPersonal.btnWeiter.PerformClick()
         With Haupt.frmKulturen
-            Pruefe(.trvKult1, .lstKult2, .btnRein, .btnRaus, "Tomaten", "Kräuter", "Basilikum", "Topfkräuter", "Minze")
+            Pruefe(.trvKult1, .lstKult2, .btnRein, .btnRaus, "Tomaten", " Kräuter", "Basilikum", "Topfkräuter", "Minze")
         End With
     End Sub
 
@@ -42,7 +42,7 @@ Public Class Auswahl
         Haupt.frmPersonal.btnWeiter.PerformClick()
         Haupt.frmKulturen.btnWeiter.PerformClick()
         With Haupt.frmStandorte
-            Pruefe(.trvStand1, .lstStand2, .btnRein, .btnRaus, "Haus 1", "Tunnel", "Tunnel A", "Außen", "Beet 3")
+            Pruefe(.trvStand1, .lstStand2, .btnRein, .btnRaus, "Haus 1", " Tunnel", "Tunnel A", "Außen", "Beet 3")
         End With
     End Sub
 
@@ -51,7 +51,7 @@ Public Class Auswahl
         Erfassen(Nothing, Nothing, Nothing, Nothing)
         Haupt.frmZeitDatErl.btnZurück.PerformClick()
         With Haupt.frmTätigkeiten
-            Pruefe(.trvTätig1, .lstTätig2, .btnRein, .btnRaus, "Gießen", "Pflege", "Hacken", "Schnitt", "Ausgeizen")
+            Pruefe(.trvTätig1, .lstTätig2, .btnRein, .btnRaus, "Gießen", " Pflege", "Hacken", "Schnitt", "Ausgeizen")
         End With
     End Sub
 End Class

@@ -11,29 +11,30 @@ Public Class Programm
 
     ''' <summary>
     ''' Each category: a single entry, a group with one member and a nested group with one member.
+    ''' The top groups' names start with a space, as names from the office side may.
     ''' </summary>
     Public Const Stammdaten As String = "1
 Personal
 P1#Meier#Hans#P0#Falsch#
-P10#Kolonne##P0#Wahr#
+P10# Kolonne##P0#Wahr#
 P11#Huber#Eva#P10#Falsch#
 P20#Azubis##P10#Wahr#
 P21#Koch#Tim#P20#Falsch#
 Kulturen
 K1#Tomaten#K0#Falsch#
-K10#Kräuter#K0#Wahr#
+K10# Kräuter#K0#Wahr#
 K11#Basilikum#K10#Falsch#
 K20#Topfkräuter#K10#Wahr#
 K21#Minze#K20#Falsch#
 Standorte
 Sta1#Haus 1#Sta0#Falsch#
-Sta10#Tunnel#Sta0#Wahr#
+Sta10# Tunnel#Sta0#Wahr#
 Sta11#Tunnel A#Sta10#Falsch#
 Sta20#Außen#Sta10#Wahr#
 Sta21#Beet 3#Sta20#Falsch#
 Taetigkeiten
 StdT1#Gießen#StdT0#Falsch#
-StdT10#Pflege#StdT0#Wahr#
+StdT10# Pflege#StdT0#Wahr#
 StdT11#Hacken#StdT10#Falsch#
 StdT20#Schnitt#StdT10#Wahr#
 StdT21#Ausgeizen#StdT20#Falsch#
@@ -53,6 +54,14 @@ StdT21#Ausgeizen#StdT20#Falsch#
     Public Shared Function Arbeiten() As String()
         Return File.ReadAllLines(Ordner & "SyncArbeiten.dat", Encoding.Default)
     End Function
+
+    ''' <summary>
+    ''' Raises the form's Activated, as the window system does when the form is shown or a box over
+    ''' it closes; without a window manager nothing else does.
+    ''' </summary>
+    Public Shared Sub Aktivieren(ByVal f As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Ordner, True)
@@ -121,17 +130,19 @@ End Class
 
 ''' <summary>
 ''' Answers every message box that the program shows while it lives, and counts them, so that no
-''' test leaves a modal box open.
+''' test leaves a modal box open. The form given as owner is activated again as the box closes.
 ''' </summary>
 Public Class Meldungen
     Implements IDisposable
 
     Public Anzahl As Integer
     Private ReadOnly Antwort As DialogResult
+    Private ReadOnly Besitzer As Form
     Private WithEvents Uhr As New Timer With {.Interval = 50, .Enabled = True}
 
-    Public Sub New(Optional ByVal antwort As DialogResult = DialogResult.OK)
+    Public Sub New(Optional ByVal antwort As DialogResult = DialogResult.OK, Optional ByVal besitzer As Form = Nothing)
         Me.Antwort = antwort
+        Me.Besitzer = besitzer
     End Sub
 
     Private Sub Uhr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Uhr.Tick
@@ -139,6 +150,7 @@ Public Class Meldungen
             If f.Modal AndAlso f.DialogResult = DialogResult.None Then
                 f.DialogResult = Antwort
                 Anzahl += 1
+                If Besitzer IsNot Nothing Then Programm.Aktivieren(Besitzer)
                 Exit For
             End If
         Next
