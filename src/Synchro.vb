@@ -256,12 +256,14 @@ Public Class Synchro
         End Using
     End Sub
     ''' <summary>
-    ''' Returns False on any exception, also when the file is missing. Rows read before the error
-    ''' stay in the table.
+    ''' Returns False on any exception but a missing file, which means no work is saved yet. Rows
+    ''' read before the error stay in the table.
     ''' </summary>
     Public Function ArbeitenEinlesen() As Boolean
         Try
             ArbeitenEinlesenCode()
+            Return True
+        Catch ex As IO.FileNotFoundException
             Return True
         Catch ex As Exception
             Return False

@@ -287,7 +287,7 @@ Public Class frmAnzeigen
 
         ' Stored work that can't be read would be lost by the rewrite below, so nothing is deleted
         ' then.
-        If Not SYNC.ArbeitenEinlesen() And IO.File.Exists("\My Documents\BeTaMobil\SyncArbeiten.dat") Then
+        If Not SYNC.ArbeitenEinlesen() Then
             MsgBox("Gespeicherte Arbeiten konnten nicht eingelesen werden!", MsgBoxStyle.Critical, "BeTaMobil")
             Exit Sub
         End If

@@ -117,7 +117,7 @@ Public Class frmZeitDatErl
 
         ' Stored work that can't be read would be lost by the rewrite below, so nothing is saved
         ' then.
-        If Not Sync.ArbeitenEinlesen() And IO.File.Exists("\My Documents\BeTaMobil\SyncArbeiten.dat") Then
+        If Not Sync.ArbeitenEinlesen() Then
             MsgBox("Gespeicherte Arbeiten konnten nicht eingelesen werden!", MsgBoxStyle.Critical, "BeTaMobil")
             Exit Sub
         End If
