@@ -54,10 +54,10 @@ Public Class frmKulturen
                         AktualisierenKultAuswahl()
                         Exit For
                     Else 'Mehreren Elementen 
-                        Dim ähh As String = KultTab.Rows(i).Item(0)
+                        Dim strUeNr As String = KultTab.Rows(i).Item(0)
                         ' For a group row, column 0 is the number that its members carry in column
                         ' 2.
-                        GruppenMitgliederAuswaehlen(ähh)
+                        GruppenMitgliederAuswaehlen(strUeNr)
                     End If
                 End If
             Catch ex As Exception 'Fehlerbehandlung
@@ -74,16 +74,16 @@ Weiter:
                 If KultTab.Rows(i).Item(2) = strUeNr Then
                     If KultTab.Rows(i).Item(3) = "Falsch" Then  'Einzelselektion 
                         'Kultur 
-                        For e As Integer = 0 To (KultAuswahlTab.Rows.Count - 1)
-                            If LTrim(KultTab.Rows(i).Item(1)) = LTrim(KultAuswahlTab.Rows(e).Item(1)) Then
+                        For j As Integer = 0 To (KultAuswahlTab.Rows.Count - 1)
+                            If LTrim(KultTab.Rows(i).Item(1)) = LTrim(KultAuswahlTab.Rows(j).Item(1)) Then
                                 GoTo Weiter
                             End If
                         Next
                         KultAuswahlTab.Rows.Add(KultTab.Rows(i).ItemArray)
                         AktualisierenKultAuswahl()
                     Else 'Mehreren Elementen 
-                        Dim ähh As String = KultTab.Rows(i).Item(0)
-                        GruppenMitgliederAuswaehlen(ähh)
+                        Dim strNeueUeNr As String = KultTab.Rows(i).Item(0)
+                        GruppenMitgliederAuswaehlen(strNeueUeNr)
                     End If
                 End If
             Catch ex As Exception  'Fehlerbehandlung

@@ -147,8 +147,8 @@ weiter3:
     Public Sub Aktualisieren()
         Dim i As Integer
         Dim j As Integer = -1
-        Dim strUeNr3 As String
-        Dim strUeNr4 As String
+        Dim strName As String
+        Dim strUeNr As String
 
         trvPers1.Nodes.Clear()
         For i = 0 To PersTab.Rows.Count - 1
@@ -158,17 +158,17 @@ weiter3:
 
                 If PersTab.Rows(i).Item(4) <> "Wahr" Then
 
-                    strUeNr3 = PersTab.Rows(i).Item(2) & " " & PersTab.Rows(i).Item(1)
-                    trvPers1.Nodes.Add(strUeNr3)
+                    strName = PersTab.Rows(i).Item(2) & " " & PersTab.Rows(i).Item(1)
+                    trvPers1.Nodes.Add(strName)
                     ' j must advance for every added root node so that Nodes(j) is the group node
                     ' just added.
                     j = j + 1
                 Else
-                    strUeNr3 = PersTab.Rows(i).Item(1)
-                    trvPers1.Nodes.Add(strUeNr3)
-                    strUeNr4 = PersTab.Rows(i).Item(0)
+                    strName = PersTab.Rows(i).Item(1)
+                    trvPers1.Nodes.Add(strName)
+                    strUeNr = PersTab.Rows(i).Item(0)
                     j = j + 1
-                    EbeneHinzufuegen(strUeNr4, trvPers1.Nodes(j))
+                    EbeneHinzufuegen(strUeNr, trvPers1.Nodes(j))
                 End If
             End If
 

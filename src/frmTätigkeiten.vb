@@ -142,8 +142,8 @@ Public Class frmTätigkeiten
 
     Sub Aktualisieren()
         Dim intTäZ As Integer
+        Dim strName As String
         Dim strUeNr As String
-        Dim strUeUeNr As String
         Dim intNeueKnoten As Integer
         intNeueKnoten = -1
 
@@ -153,17 +153,17 @@ Public Class frmTätigkeiten
             ' "StdT0" in the parent column marks top-level entries.
             If TätigTab.Rows(intTäZ).Item(2) = "StdT0" Then
                 If TätigTab.Rows(intTäZ).Item(3) <> "Wahr" Then
-                    strUeNr = TätigTab.Rows(intTäZ).Item(1)
-                    trvTätig1.Nodes.Add(strUeNr)
+                    strName = TätigTab.Rows(intTäZ).Item(1)
+                    trvTätig1.Nodes.Add(strName)
                     ' Counts the nodes added since Clear, so it is the index of the node just
                     ' added.
                     intNeueKnoten = intNeueKnoten + 1
                 Else
-                    strUeNr = TätigTab.Rows(intTäZ).Item(1)
-                    trvTätig1.Nodes.Add(strUeNr)
-                    strUeUeNr = TätigTab.Rows(intTäZ).Item(0)
+                    strName = TätigTab.Rows(intTäZ).Item(1)
+                    trvTätig1.Nodes.Add(strName)
+                    strUeNr = TätigTab.Rows(intTäZ).Item(0)
                     intNeueKnoten = intNeueKnoten + 1
-                    EbeneHinzufuegen(strUeUeNr, trvTätig1.Nodes(intNeueKnoten))
+                    EbeneHinzufuegen(strUeNr, trvTätig1.Nodes(intNeueKnoten))
                 End If
             End If
         Next
@@ -171,23 +171,23 @@ Public Class frmTätigkeiten
 
     Sub EbeneHinzufuegen(ByVal strUeNr As String, ByVal tn As TreeNode)
         Dim intTäZ As Integer
-        Dim strUeUeNr As String
-        Dim strUnterNr As String
+        Dim strName As String
+        Dim strNeueUeNr As String
         Dim intNeueKnoten As Integer
         intNeueKnoten = -1
 
         For intTäZ = 0 To TätigTab.Rows.Count - 1
             If TätigTab.Rows(intTäZ).Item(2) = strUeNr Then
                 If TätigTab.Rows(intTäZ).Item(3) <> "Wahr" Then
-                    strUeUeNr = TätigTab.Rows(intTäZ).Item(1)
-                    tn.Nodes.Add(strUeUeNr)
+                    strName = TätigTab.Rows(intTäZ).Item(1)
+                    tn.Nodes.Add(strName)
                     intNeueKnoten = intNeueKnoten + 1
                 Else
-                    strUeUeNr = TätigTab.Rows(intTäZ).Item(1)
-                    tn.Nodes.Add(strUeUeNr)
-                    strUnterNr = TätigTab.Rows(intTäZ).Item(0)
+                    strName = TätigTab.Rows(intTäZ).Item(1)
+                    tn.Nodes.Add(strName)
+                    strNeueUeNr = TätigTab.Rows(intTäZ).Item(0)
                     intNeueKnoten = intNeueKnoten + 1
-                    EbeneHinzufuegen(strUnterNr, tn.Nodes(intNeueKnoten))
+                    EbeneHinzufuegen(strNeueUeNr, tn.Nodes(intNeueKnoten))
                 End If
             End If
         Next
