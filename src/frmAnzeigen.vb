@@ -37,8 +37,7 @@ Public Class frmAnzeigen
         Dim j As Integer
         Dim bereitsvergeben As Boolean
         Dim counter As Integer
-        Dim personal1 As Single = 0
-        Dim personal2 As Integer = 0
+        Dim dauer As Single = 0
         Dim nochmalsvergeben As Boolean = False
 
         bereitsvergeben = False
@@ -96,7 +95,6 @@ Public Class frmAnzeigen
                         Next
                         If nochmalsvergeben = False Then
                             lstArbeitsgänge.Items.Add(Personal.Rows(j).Item(2) & " " & Personal.Rows(j).Item(1))
-                            personal2 = personal2 + 1
                         End If
                     End If
                 Next j
@@ -200,12 +198,12 @@ Public Class frmAnzeigen
             If Arbeiten.Rows(i).Item(7) = Position Then
                 ' No Exit For here, so the last matching row's duration is shown, e.g. rows with 2
                 ' and 1.5 show 1.5.
-                personal1 = Arbeiten.Rows(i).Item(5)
+                dauer = Arbeiten.Rows(i).Item(5)
             End If
         Next i
         ' Inserted at index 1 so the duration sits directly under the header line, above the date.
         ' Rounded to three decimals, e.g. 1.23456 becomes 1.235.
-        lstArbeitsgänge.Items.Insert(1, "Dauer: " & Math.Round(personal1, 3) & " Stunden")
+        lstArbeitsgänge.Items.Insert(1, "Dauer: " & Math.Round(dauer, 3) & " Stunden")
     End Sub
 
     Private Sub btnEnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnde.Click
@@ -281,7 +279,6 @@ Public Class frmAnzeigen
         'Löschen eines ganzen Arbeitsgangs
 
         Dim z As Integer
-        Dim n As Boolean
         Dim gesamt As Integer
         Dim SYNC As New Synchro
 
@@ -293,7 +290,6 @@ Public Class frmAnzeigen
         End If
 
         gesamt = 0
-        n = False
         gesamt = Arbeitsgaenge.AnzahlTeilArbeitsgaenge
 
         ' gesamt is read once before the loop.
