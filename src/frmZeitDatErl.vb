@@ -1,20 +1,18 @@
 Public Class frmZeitDatErl
     Public Arbeitsgaenge As New clsArbeitsgaenge
 
-    Private zeile(8) As String
 
 
     Sub btnSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSpeichern.Click
-        Dim Sync As New Synchro(), count2 As Integer, dauer As Single
+        Dim Sync As New Synchro(), ArbeitsgangID As Integer, dauer As Single
         Dim n As Integer
         Dim zaehler As Integer
         Dim i As Integer
         Dim k As Integer
         Dim w As Integer
         Dim t As Integer
-        Dim Anzahl As Integer
 
-        count2 = 0
+        ArbeitsgangID = 0
         ' Only the combination 0 hours and 0 minutes is rejected.
         If cbxStunden.Text = "0" And cbxMinuten.Text = "0" Then
             MsgBox("Bitte geben Sie eine Zeitdauer ein", MsgBoxStyle.Information, "BeTaMobil")
@@ -129,31 +127,28 @@ Public Class frmZeitDatErl
         ' Einlesen der Stammdatendatei
         For zaehler = 0 To Sync.StammArbeitenTabTemp.Rows.Count - 1
             n = Arbeitsgaenge.Add()
-            Arbeitsgaenge.Kultur(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(0)
-            Arbeitsgaenge.Standort(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(1)
-            Arbeitsgaenge.Personal(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(2)
-            Arbeitsgaenge.Taetigkeit(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(3)
-            Arbeitsgaenge.Datum(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(4)
-            Arbeitsgaenge.Dauer(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(5)
-            Arbeitsgaenge.Erlaeuterung(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(6)
-            Arbeitsgaenge.ArbeitsgangID(n) = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(7)
-            ' count2 ends up as the highest existing ArbeitsgangID, or 0 if there are no records,
+            Arbeitsgaenge.Kultur(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(0)
+            Arbeitsgaenge.Standort(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(1)
+            Arbeitsgaenge.Personal(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(2)
+            Arbeitsgaenge.Taetigkeit(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(3)
+            Arbeitsgaenge.Datum(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(4)
+            Arbeitsgaenge.Dauer(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(5)
+            Arbeitsgaenge.Erlaeuterung(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(6)
+            Arbeitsgaenge.ArbeitsgangID(n) = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(7)
+            ' ArbeitsgangID ends up as the highest existing one, or 0 if there are no records,
             ' so the new ID below is one higher (1 for an empty file).
-            If (Sync.StammArbeitenTabTemp.Rows(zaehler).Item(7) > count2) Then
-                count2 = Sync.StammArbeitenTabTemp.Rows(CInt(zaehler)).Item(7)
+            If (Sync.StammArbeitenTabTemp.Rows(zaehler).Item(7) > ArbeitsgangID) Then
+                ArbeitsgangID = Sync.StammArbeitenTabTemp.Rows(zaehler).Item(7)
             End If
         Next
         ' AWG-IDs eins größer machen
 
         ' Alle Daten eingegeben
-        count2 += 1
+        ArbeitsgangID += 1
 
         ' Division binds first, so "2" + "45" / 60 gives 2 + 0.75 = 2.75 hours; the texts are
         ' converted to numbers, and the minute list allows only quarter-hour steps.
         dauer = cbxStunden.Text + cbxMinuten.Text / 60
-
-        ' Anzahl der Daten
-        Anzahl = Anzahl1 * Anzahl2 * Anzahl3 * Anzahl4
 
         ' One record per combination of staff, crop, location and task, e.g. 2 × 3 × 1 × 1 = 6
         ' records.
@@ -174,7 +169,7 @@ Public Class frmZeitDatErl
                         ' the note.
                         Arbeitsgaenge.Erlaeuterung(n) = Replace(Replace(Replace(txtErläut.Text, "#", " "), vbCr, ""), vbLf, " ")
                         ' Every combination gets the same ID, so they form one work entry.
-                        Arbeitsgaenge.ArbeitsgangID(n) = count2
+                        Arbeitsgaenge.ArbeitsgangID(n) = ArbeitsgangID
                     Next t
                 Next w
             Next k
