@@ -4,8 +4,6 @@ Public Class Synchro
     Public StammStandTabTemp As New DataTable
     Public StammTätigTabTemp As New DataTable
     Public StammArbeitenTabTemp As New DataTable
-    Dim persbaum As New TreeView
-    Dim datzeile As DataRow
 
     ''' <summary>
     ''' Returns the live table, not a copy. Callers see every later reload.
@@ -55,7 +53,6 @@ Public Class Synchro
     End Function
 
     Public Sub StammEinlesenCode(Optional ByVal blnReset As Boolean = True)
-        Dim t As Integer
         Dim i As Integer
         Dim P As Integer = 0
         Dim K As Integer = 0
@@ -65,8 +62,8 @@ Public Class Synchro
         Dim blnFirst As Boolean = True
         Dim blnKat As Boolean = False
         Dim position As Integer
-        Dim char2 As String
-        Dim RR As Integer
+        Dim Zeichen As String
+        Dim Zeichenzaehler As Integer
         ' Encoding.Default reads the file in the device's ANSI code page, which the umlauts in the
         ' data depend on.
         Using Textdatei As New System.IO.StreamReader("\My Documents\BeTaMobil\SyncStamm.dat", System.Text.Encoding.Default)
@@ -126,7 +123,6 @@ Public Class Synchro
                         blnKat = True
                     Case Else
                         blnKat = False
-                        t = 0
                 End Select
                 ' The first line of the file always sets frmHaupt.Modus. If it is not a category name,
                 ' it is not stored as data, because no category is active yet.
@@ -144,26 +140,27 @@ Public Class Synchro
                         ' before the loop and each data line adds exactly one row.
                         StammPersTabTemp.Rows.Add()
                         position = 0
-                        RR = 0
+                        Zeichenzaehler = 0
                         For i = 1 To Len(Line)
-                            RR += 1
-                            char2 = Mid(Line, i, 1)
+                            Zeichenzaehler += 1
+                            Zeichen = Mid(Line, i, 1)
                             'alles bis zu einem Hashtag auslesen:
-                            If char2 = "#" Then
+                            If Zeichen = "#" Then
                                 'hier noch überprüfen ob doppeltes Hashtag:
                                 If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
                                     ' Fields end at each "#"; text after the last "#" is dropped.
-                                    ' Example: "12#Meier##" gives "12", "Meier", "". RR counts the
-                                    ' characters since the previous "#", including the "#" itself.
-                                    StammPersTabTemp.Rows(P)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    ' Example: "12#Meier##" gives "12", "Meier", "".
+                                    ' Zeichenzaehler counts the characters since the previous "#",
+                                    ' including the "#" itself.
+                                    StammPersTabTemp.Rows(P)(position) = Mid(Line, i - (Zeichenzaehler - 1), Zeichenzaehler - 1)
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 Else
                                     ' A "#" right after another "#" stores an empty field, so columns
                                     ' keep their positions.
                                     StammPersTabTemp.Rows(P)(position) = ""
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 End If
                             End If
                         Next
@@ -172,20 +169,20 @@ Public Class Synchro
                     If Stammkategorie = "Kulturen" Then
                         StammKultTabTemp.Rows.Add()
                         position = 0
-                        RR = 0
+                        Zeichenzaehler = 0
                         For i = 1 To Len(Line)
-                            RR += 1
-                            char2 = Mid(Line, i, 1)
+                            Zeichenzaehler += 1
+                            Zeichen = Mid(Line, i, 1)
                             'alles bis zu einem Hashtag auslesen:
-                            If char2 = "#" Then
+                            If Zeichen = "#" Then
                                 If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
-                                    StammKultTabTemp.Rows(K)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    StammKultTabTemp.Rows(K)(position) = Mid(Line, i - (Zeichenzaehler - 1), Zeichenzaehler - 1)
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 Else
                                     StammKultTabTemp.Rows(K)(position) = ""
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 End If
 
 
@@ -196,20 +193,20 @@ Public Class Synchro
                     If Stammkategorie = "Standorte" Then
                         StammStandTabTemp.Rows.Add()
                         position = 0
-                        RR = 0
+                        Zeichenzaehler = 0
                         For i = 1 To Len(Line)
-                            RR += 1
-                            char2 = Mid(Line, i, 1)
+                            Zeichenzaehler += 1
+                            Zeichen = Mid(Line, i, 1)
                             'alles bis zu einem Hashtag auslesen:
-                            If char2 = "#" Then
+                            If Zeichen = "#" Then
                                 If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
-                                    StammStandTabTemp.Rows(S)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    StammStandTabTemp.Rows(S)(position) = Mid(Line, i - (Zeichenzaehler - 1), Zeichenzaehler - 1)
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 Else
                                     StammStandTabTemp.Rows(S)(position) = ""
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 End If
 
 
@@ -220,20 +217,20 @@ Public Class Synchro
                     If Stammkategorie = "Taetigkeiten" Then
                         StammTätigTabTemp.Rows.Add()
                         position = 0
-                        RR = 0
+                        Zeichenzaehler = 0
                         For i = 1 To Len(Line)
-                            RR += 1
-                            char2 = Mid(Line, i, 1)
+                            Zeichenzaehler += 1
+                            Zeichen = Mid(Line, i, 1)
                             'alles bis zu einem Hashtag auslesen:
-                            If char2 = "#" Then
+                            If Zeichen = "#" Then
                                 If i = 1 OrElse Not Mid(Line, i - 1, 1) = "#" Then
-                                    StammTätigTabTemp.Rows(T1)(position) = Mid(Line, i - (RR - 1), RR - 1)
+                                    StammTätigTabTemp.Rows(T1)(position) = Mid(Line, i - (Zeichenzaehler - 1), Zeichenzaehler - 1)
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 Else
                                     StammTätigTabTemp.Rows(T1)(position) = ""
                                     position += 1
-                                    RR = 0
+                                    Zeichenzaehler = 0
                                 End If
 
 
@@ -243,7 +240,6 @@ Public Class Synchro
                     End If
                 End If
                 blnKat = False
-                t = t + 1
             Loop
             ' The forms are reset only after all tables are filled, so they never see a half-loaded
             ' state.
@@ -271,13 +267,12 @@ Public Class Synchro
     End Function
     Public Sub ArbeitenEinlesenCode()
         Dim i As Integer
-        Dim AnzahlWerte As Integer
         Using ArbeitsBearbeitungstext As System.IO.StreamReader = IO.File.OpenText("\My Documents\BeTaMobil\SyncArbeiten.dat")
             Dim Arbeitzeile As String
             ' Arbeitzaehler is not reset per line. It starts at zero on each line only if the previous
             ' line ended with "#", which ArbeitenSpeichern always writes.
             Dim Arbeitzaehler As Integer = 0
-            Dim [Char] As String
+            Dim Zeichen As String
             Dim position As Integer
             Dim P As Integer = -1
             StammArbeitenTabTemp.Clear()
@@ -299,8 +294,8 @@ Public Class Synchro
                 StammArbeitenTabTemp.Rows.Add()
                 For i = 1 To Len(Arbeitzeile)
                     Arbeitzaehler += 1
-                    [Char] = Mid(Arbeitzeile, i, 1)
-                    If [Char] = "#" Then
+                    Zeichen = Mid(Arbeitzeile, i, 1)
+                    If Zeichen = "#" Then
                         ' Every "#" ends a field, so "##" stores an empty one. The counter is reset on
                         ' every "#".
                         StammArbeitenTabTemp.Rows(P).Item(position) = Mid(Arbeitzeile, i - (Arbeitzaehler - 1), Arbeitzaehler - 1)
