@@ -78,7 +78,6 @@ Public Class clsArbeitsgaenge
             If Not AG(i).Geloescht Then
                 intAnzahlTemp = intAnzahlTemp + 1
                 ReDim Preserve AGTemp(intAnzahlTemp)
-                AGTemp(intAnzahlTemp) = New clsTeilArbeitsgang()
                 ' The kept object itself is stored, so the ID change below alters that same
                 ' object.
                 AGTemp(intAnzahlTemp) = AG(i)
@@ -92,7 +91,6 @@ Public Class clsArbeitsgaenge
             End If
         Next i
         intAnzahl = intAnzahlTemp
-        ReDim AG(intAnzahl)
         AG = AGTemp
         ' AG now refers to this array. A fresh AGTemp means a later Update that keeps nothing does
         ' not hand back this list again.
