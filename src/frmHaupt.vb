@@ -64,7 +64,7 @@ Public Class frmHaupt
     End Sub
 
     'Zeitverzögerung für den Start der Eingabe
-    Private Sub ptbLogo_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ptbLogo.Click
+    Private Sub ptbLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ptbLogo.Click
 
         Starten()
 

@@ -1,7 +1,6 @@
 Public Class frmKulturen
     Dim KultTab As DataTable
     Public KultAuswahlTab As New DataTable
-    Dim Zeilenanz As Integer
 
     Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click
         frmHaupt.frmStandorte.Visible = True

@@ -3,8 +3,6 @@ Public Class frmStandorte
     Dim StandTab As DataTable
     Public StandAuswahlTab As New DataTable
 
-    Dim Zeilenanz As Integer
-
     '__________________________________________________________________________
 
     Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click

@@ -2,7 +2,6 @@ Imports System.Data.OleDb
 Public Class frmTätigkeiten
     Dim TätigTab As DataTable
     Public TätigAuswahlTab As New DataTable
-    Dim Zeilenanz As Integer
 
     Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click
         frmHaupt.frmZeitDatErl.Visible = True
