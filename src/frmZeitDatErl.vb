@@ -2,7 +2,6 @@ Public Class frmZeitDatErl
     Public Arbeitsgaenge As New clsArbeitsgaenge
 
 
-
     Sub btnSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSpeichern.Click
         Dim Sync As New Synchro(), ArbeitsgangID As Integer, dauer As Single
         Dim n As Integer
